@@ -83,7 +83,7 @@ Public Class frmMain
             Clear() 'calls sub-rutine to clear the text box
         Else
             'guessedNum is given the value of the entered number, converted to a double instead of a string
-            Dim guessedNum As Double = Convert.ToDouble(txtInput.Text)
+            Dim guessedNum As Double = CDbl(txtInput.Text)
             ' Clamping to -1..101 before Convert.ToInt16 keeps very large entries from overflowing
             ' Int16, and anything outside 1..100 still fails the range check. Convert.ToInt16
             ' rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
