@@ -84,10 +84,10 @@ Public Class frmMain
         Else
             'guessedNum is given the value of the entered number, converted to a double instead of a string
             Dim guessedNum As Double = CDbl(txtInput.Text)
-            ' Clamping to -1..101 before Convert.ToInt16 keeps very large entries from overflowing
-            ' Int16, and anything outside 1..100 still fails the range check. Convert.ToInt16
-            ' rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
-            integerGuess = Convert.ToInt16(Math.Min(Math.Max(guessedNum, -1), 101))
+            ' Clamping to -1..101 (NaN, which IsNumeric accepts, to -1) before Convert.ToInt16 keeps very
+            ' large entries and NaN from overflowing Int16, and anything outside 1..100 still fails the
+            ' range check. Convert.ToInt16 rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
+            integerGuess = Convert.ToInt16(If(Double.IsNaN(guessedNum), -1, Math.Min(Math.Max(guessedNum, -1), 101)))
             'Then the value is checked to see if it's within the set range which is between 1 & 100:
             If integerGuess > 100 Or integerGuess < 1 Then
                 MsgBox("Incorrect Input: You must enter a number between 1 and 100")

@@ -164,7 +164,7 @@ Public Class GameTests
                  End Sub)
     End Sub
 
-    'Entries are read as Visual Basic reads numbers, halves rounded to even, and huge ones fail the range check.
+    'Entries are read as Visual Basic reads numbers, halves rounded to even, and huge ones and NaN fail the range check.
     <Fact>
     Public Sub EntriesAreReadAsVisualBasicNumbers()
         Play(50, Sub(form)
@@ -174,6 +174,7 @@ Public Class GameTests
                      Assert.Equal("Guess: 2- is too low!" & vbNewLine & "Guess: 4- is too low!" & vbNewLine & "Guess: 16- is too low!" & vbNewLine, Output(form))
                      Assert.Equal(BadInput, Guess(form, "5-"))
                      Assert.Equal(BadInput, Guess(form, "100000"))
+                     Assert.Equal(BadInput, Guess(form, "NaN"))
                      Assert.Equal("3", Count(form))
                  End Sub)
     End Sub
