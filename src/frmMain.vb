@@ -35,7 +35,7 @@ Public Class frmMain
         'random generation of the number to be matched against the users input
         Dim randomNum As New Random()
         ' Random.Next excludes its upper bound, so the secret number is 1 to 100.
-        intNumber = Convert.ToInt16(randomNum.Next(1, 101))
+        intNumber = randomNum.Next(1, 101)
         'sets the display of the summary accumulator to zero:
         lblGuessNum.Text = "0"
     End Sub
