@@ -8,7 +8,7 @@ Public Class frmMain
     'guess storage & matching:
     Dim aryGuess(9) As Integer
     'output:
-    Dim input As String
+    Dim output As String
     'general purpose:
     Dim counter As Integer = 0
     'parsing the gussed input value to an integer:
@@ -73,7 +73,7 @@ Public Class frmMain
     'The following sub is called when the user hits the ok button and is also called within the tracking & storing of values section:
     Private Sub Write()
         ' Output lines build up for the whole round and are only cleared by GenerateNumber.
-        lblOutput.Text = lblOutput.Text & input & vbNewLine
+        lblOutput.Text = lblOutput.Text & output & vbNewLine
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -112,7 +112,7 @@ Public Class frmMain
                     'user arrives at the correct number & wins; will not have to clear because will not be allowed
                     'to continue to play if the user wins and the button is disabled. 
                     If integerGuess = intNumber Then
-                        input = ("Guess: " & integerGuess & "- is the right answer! You win!")
+                        output = ("Guess: " & integerGuess & "- is the right answer! You win!")
                         guessAccumulator() 'This is the sub that parses the count of how many times the user has guessed
                         ' Disabling OK is what stops further guesses. Only GenerateNumber enables
                         ' it again.
@@ -120,13 +120,13 @@ Public Class frmMain
                         Write() 'sub output is added to the output var
                         Clear() 'sub rutine to clear text box and set focus
                     ElseIf integerGuess > intNumber Then 'user guessed to high; clear because no win & user has lost
-                        input = ("Guess: " & integerGuess & "- is too high!") 'outputs that guess is too high
+                        output = ("Guess: " & integerGuess & "- is too high!") 'outputs that guess is too high
                         StoreValue() 'parses the new guess value into the array & increments the counter
                         guessAccumulator() 'This is the sub that parses the count of how many times the user has guessed
                         Write() 'sub output is added to the output var
                         Clear() 'sub rutine to clear text box and set focus
                     Else 'user guessed to low; clear because no win & user has lost
-                        input = ("Guess: " & integerGuess & "- is too low!") 'outputs that guess is too low
+                        output = ("Guess: " & integerGuess & "- is too low!") 'outputs that guess is too low
                         StoreValue() 'parses the new guess value into the array & increments the counter
                         guessAccumulator() 'This is the sub that parses the count of how many times the user has guessed
                         Write() 'sub output is added to the output var
@@ -136,7 +136,7 @@ Public Class frmMain
                 ' This check also runs after a rejected repeat, but accumulator has not changed
                 ' then. A win on the tenth guess is excluded by the second test.
                 If accumulator = 10 And integerGuess <> intNumber Then
-                    input = ("You Lose! The number was: " & intNumber & " and you've used all ten of your guesses!")
+                    output = ("You Lose! The number was: " & intNumber & " and you've used all ten of your guesses!")
                     Write()
                     Clear()
                     btnOK.Enabled = False
